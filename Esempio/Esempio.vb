@@ -6,6 +6,8 @@ Imports RegistrazioneIVAPeriodica2021.WebServiceServizioAttivazioni
 
 Module Esempio
     Sub Main(args As String())
+        ' Under Mono, a blocking HTTP call on a thread that holds the form's context can miss its reply.
+        WindowsFormsSynchronizationContext.AutoInstall = False
         Dim form As New clsFileXmlIva2021.frmImportZIP()
         form.Show()
 
@@ -24,6 +26,7 @@ Module Esempio
         licenza.VerificaLicenzaAsync("CODICE")
         Do Until fatto
             Application.DoEvents()
+            Threading.Thread.Sleep(10)
         Loop
         form.Close()
     End Sub

@@ -27,18 +27,30 @@ Public Class ServiziTests
         Assert.Equal("Accettato", Live.Esito(New EsitoRequest With {.IdentificativoSdI = id}).Esito)
     End Sub
 
-    <Fact>
-    Public Sub VerificaLicenzaAsyncSollevaCompletedRifiutata()
+    Private Shared Function Verifica(url As String) As VerificaLicenzaCompletedEventArgs
         Dim args As VerificaLicenzaCompletedEventArgs = Nothing
         Dim fatto As New Threading.ManualResetEventSlim()
-        Dim licenza As New ServizioAttivazioni With {.Url = StandInServer.IndirizzoLicenza}
+        Dim licenza As New ServizioAttivazioni With {.Url = url}
         AddHandler licenza.VerificaLicenzaCompleted, Sub(sender, e)
                                                          args = e
                                                          fatto.Set()
                                                      End Sub
         licenza.VerificaLicenzaAsync("CODICE")
         Assert.True(fatto.Wait(30000))
+        Return args
+    End Function
+
+    <Fact>
+    Public Sub VerificaLicenzaAsyncSollevaCompletedRifiutata()
+        Dim args = Verifica(StandInServer.IndirizzoLicenza)
         Assert.Null(args.Error)
         Assert.False(args.Result)
+    End Sub
+
+    <Fact>
+    Public Sub VerificaLicenzaSenzaServizioResultRilanciaLErrore()
+        Dim args = Verifica("http://localhost:8735/Nessuno")
+        Assert.NotNull(args.Error)
+        Assert.Throws(Of Reflection.TargetInvocationException)(Function() args.Result)
     End Sub
 End Class

@@ -14,6 +14,8 @@ Public Class clsFileXmlIva2021Tests
 
     <Fact>
     Public Sub FormImportZipMostrataHaLaBarra()
+        ' Leaves no form context on the test thread, where Mono's HTTP calls would wait on it.
+        Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
         Using form As New clsFileXmlIva2021.frmImportZIP()
             form.Show()
             Assert.True(form.Visible)
