@@ -1,5 +1,5 @@
 ' Stand-in for the SdI file service and for the licence service, which can't be had here.
-' The SdI stand-in serves 001's contract on both addresses of 001's configuration file;
+' The SdI stand-in serves IVAPeriodica2021's contract on both addresses of its configuration file;
 ' the licence stand-in always refuses.
 Imports System.ServiceModel
 Imports System.ServiceModel.Configuration
