@@ -20,7 +20,7 @@ Module basGestioneErrore
                 Dim NuovoErrore As New MondoAbacoGestioneErrore.clsMondoAbacoGestioneErrore
                 Dim Errore As String
                 ' Release falls back to "1.0.0" if no "Rel" setting is stored.
-                Errore = NuovoErrore.GestioneErroreRest_Y_N("Programma: IVAPeriodica2021 creafilexml " & vbCr & "Rel.: " & GetSetting("IVAPeriodica2021", "Costanti", "Rel", "1.0.0") & vbCr & "GestioneErrore: " & Dadove & vbCr & "Errore: " & Numero & ", " & Descrizione & "")
+                Errore = NuovoErrore.GestioneErroreRest_Y_N("Programma: IVAPeriodica2021 creafilexml " & vbCr & "Rel.: " & GetSetting("IVAPeriodica2021", "Costanti", "Rel", "1.0.0") & vbCr & "GestioneErrore: " & Dadove & vbCr & "Errore: " & Numero & ", " & Descrizione)
                 If Errore = "N" Then
                     Return "N"
                 End If
